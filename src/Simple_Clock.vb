@@ -33,8 +33,7 @@ Public Class Simple_Clock
         Time_Label.Text = Hour_and_Minutes
 
         ' Month runs 1 to 12. The weekday is the enum name, so it stays English in any culture.
-        Hour_and_Minutes = Mid(T_Now.DayOfWeek.ToString, 1, 3) & ", " & Months(T_Now.Month - 1) & " " & T_Now.Day.ToString
-        Date_Label.Text = Hour_and_Minutes
+        Date_Label.Text = Mid(T_Now.DayOfWeek.ToString, 1, 3) & ", " & Months(T_Now.Month - 1) & " " & T_Now.Day.ToString
     End Sub
 
     Private Sub Main_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Main_Timer.Tick
